@@ -306,6 +306,7 @@ Partial Public Class GWB
         ADM.CopyPasteMemo.Question = Me.RTBE.Quest.Text
         ADM.CopyPasteMemo.QuestionRTF = Me.RTBE.Quest.Rtf
         ADM.CopyPasteMemo.AnswerRTF = Me.RTBE.Ans.Rtf
+        ADM.CopyPasteMemo.AnsTemplate = Me.RTBE.Template.Text
         ADM.CopyPasteMemo.ImageQ = Me.TextBoxIQ.Text
         ADM.CopyPasteMemo.ImageA = Me.TextBoxIA.Text
         ADM.CopyPasteMemo.ClipQ = Me.TextBoxCQ.Text

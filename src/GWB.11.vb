@@ -157,7 +157,7 @@ Partial Public Class GWB : Inherits System.Windows.Forms.Form
     End If
     ' Runs after either outcome, so the status is back at Intro whether registration worked or
     ' not. Activate brings the form forward again after the modal boxes.
-    Status.Now = s.Intro
+    Status.Now = Status.s.Intro
     Me.Activate()
   End Sub
 
@@ -235,7 +235,7 @@ Partial Public Class GWB : Inherits System.Windows.Forms.Form
 
   Private Sub HideImage_Click(ByVal sender As System.Object, _
                               ByVal e As System.EventArgs) _
-                          Handles btnHideImage.Click
+                          Handles btnHideImage.Click, MemoPic.Click
     InitializeTimerCursor()
     MemoPic.Visible = False
     btnHideImage.Visible = False
@@ -316,7 +316,7 @@ Partial Public Class GWB : Inherits System.Windows.Forms.Form
     InitializeTimerCursor()
     ' Leaving chat resets the status to Intro before the refresh, so GWB_refresh sees Intro and
     ' not Chat.
-    If Status.Now = s.Chat Then
+    If Status.Now = Status.s.Chat Then
       Status.Intro()
     End If
     GWB_refresh("continue")
@@ -507,7 +507,7 @@ Partial Public Class GWB : Inherits System.Windows.Forms.Form
       Me.Cursor = Cursors.Default
       placeMyEllaPic()
       setEllaPic()
-      myEllaPic.Show()
+      If Settings.ViewElla Then myEllaPic.Show()
       Me.Activate()
     End If
   End Sub

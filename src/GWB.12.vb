@@ -118,7 +118,7 @@ Partial Public Class GWB
         If Not Settings.ViewToolTips Then Exit Sub
         ' The tooltip is chosen on every focus, because Status.Now can switch between chat and
         ' search while the form is open.
-        If Status.Now = s.Chat Then
+        If Status.Now = Status.s.Chat Then
             ToolTip1.SetToolTip(TextBoxSearch, "Type chat input here, " & ControlChars.CrLf & "then press Enter key.")
         Else
             ToolTip1.SetToolTip(TextBoxSearch, "I will show Memos in order" & ControlChars.CrLf & "of best fit to all terms.")
@@ -160,7 +160,7 @@ Partial Public Class GWB
             """Add New Memo"" and then click ""PASTE.""")
         ToolTip1.SetToolTip(btnPaste, "Click to paste a Memo previously copied" & ControlChars.CrLf & _
             "with this form, then click SAVE to finish.")
-        If Status.Now = s.Chat Then
+        If Status.Now = Status.s.Chat Then
             ToolTip1.SetToolTip(TextBoxSearch, "Type your response, " & ControlChars.CrLf & _
             "then press Enter key.")
         Else

@@ -170,7 +170,7 @@ Partial Public Class GWB
     Private Sub setHdrAndHist(fDisplayMemo As Memo)
         LblHistory.Text = fDisplayMemo.History
 
-        If AnySearchScanStatus() Then
+        If Status.AnySearchScanStatus() Then
             TextBoxSearch.Text = NoCrLfDblSpace(TextBoxSearch.Text)
             If SearchFolder = "" Then
                 Me.Text = " Searching all Memo Data folders, """ +
@@ -179,13 +179,13 @@ Partial Public Class GWB
                 Me.Text = " Searching one Memo Data folder, """ +
                 SucessSearchTerms + """ found in:  "
             End If
-        ElseIf AnyNMStatus() Then
+        ElseIf Status.AnyNMStatus() Then
             Me.Text = " Learning:  "
-        ElseIf AnyScanStatus() Then
+        ElseIf Status.AnyScanStatus() Then
             Me.Text = " Browsing:  "
         Else
             ' Chat mode returns early, so the title shows no folder or position.
-            If Status.Now = s.Chat Then
+            If Status.Now = Status.s.Chat Then
                 Me.Text = "  MideTix 2.2  •  Chatting with Ella"
                 Return
             End If

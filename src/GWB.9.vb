@@ -105,7 +105,7 @@ Partial Public Class GWB
             ' Memo data is reloaded from the new folder before the status is reset and the form
             ' redrawn.
             Mem.loadInitialValues()
-            Status.Now = s.Intro
+            Status.Now = Status.s.Intro
             GWB_refresh("")
         End If
     End Sub

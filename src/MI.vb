@@ -42,7 +42,7 @@ Public Class MI
         End If
 
         ' spiel
-        If (Status.Now = s.Intro) AndAlso Util.IsTrialVersion() Then Mod1.aGWB.showBuyInfo()
+        If (Status.Now = Status.s.Intro) AndAlso Util.IsTrialVersion() Then Mod1.aGWB.showBuyInfo()
         Max = 80000
         DoMax = 0
         WhileMax = 0
@@ -53,7 +53,7 @@ Public Class MI
 
         ' default emotion
         Express.Emotion = ""
-        If Status.Now <> s.Chat Then
+        If Status.Now <> Status.s.Chat Then
             ' Returns before the history shift, counting and logging, so input outside Chat leaves
             ' no trace in BI.
             Return "Get#Memory#Response"
