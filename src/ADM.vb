@@ -72,6 +72,7 @@ Public Class ADM
         NewMemo.Answer = pMemo.Answer
         NewMemo.AnswerRTF = pMemo.AnswerRTF
         NewMemo.AnsTemplate = pMemo.AnsTemplate
+        NewMemo.DayBuilt = pMemo.DayBuilt
         Dim Resp As String
         'deal with images and clips
         'Is there a file path? 
@@ -170,7 +171,7 @@ Public Class ADM
             Return ""
         End If
         fFolder = fMemo.Dir
-        fFileName = Util.FragAftRev(iPath, "\")
+        fFileName = Util.FragAftRev(Replace(iPath, "/", "\"), "\")
         Try
             ' If a file of the same name is already in the folder, it is kept and reused rather
             ' than overwritten.
@@ -203,7 +204,7 @@ Public Class ADM
             Return ""
         End If
         fFolder = fMemo.Dir
-        fFileName = Util.FragAftRev(aPath, "\")
+        fFileName = Util.FragAftRev(Replace(aPath, "/", "\"), "\")
         ' The clip is checked for playability before anything is copied.
         If Not CtlPlayer.AudioFilePlayable(aPath) Then
             Return "Audio clip missing, corrupted, or otherwise unusable: " & fFileName

@@ -134,7 +134,7 @@ Partial Public Class GWB
         Dim showIt As New ShowImage
         With showIt
             .Text = " " & CurrDisplayImagePath()
-            .ImageBox.Image = GetImage(.Text)
+            .ImageBox.Image = GetImage(CurrDisplayImagePath())
             .ImageBox.Width = .ImageBox.Image.Width
             .ImageBox.Height = .ImageBox.Image.Height
             .Width = .ImageBox.Width + canvasWidth
@@ -385,7 +385,7 @@ Partial Public Class GWB
             ' changes. The full path goes to ImageQpath; the box shows only the file name.
             myStream = Me.OpenFileDialog1.OpenFile()
             ADM.EditMemo.ImageQpath = Me.OpenFileDialog1.FileName
-            Me.TextBoxIQ.Text = FragAftRev(Me.OpenFileDialog1.FileName, "\")
+            Me.TextBoxIQ.Text = FragAftRev(Replace(Me.OpenFileDialog1.FileName, "/", "\"), "\")
             myStream.Close()
         End If
         Me.Activate()
@@ -408,7 +408,7 @@ Partial Public Class GWB
             ' Same open check and path/name split as for the question image.
             myStream = Me.OpenFileDialog1.OpenFile()
             ADM.EditMemo.ImageApath = Me.OpenFileDialog1.FileName
-            Me.TextBoxIA.Text = FragAftRev(Me.OpenFileDialog1.FileName, "\")
+            Me.TextBoxIA.Text = FragAftRev(Replace(Me.OpenFileDialog1.FileName, "/", "\"), "\")
             myStream.Close()
         End If
         Me.Activate()
@@ -427,7 +427,7 @@ Partial Public Class GWB
             ' Same open check and path/name split as for the images.
             myStream = Me.OpenFileDialog1.OpenFile()
             ADM.EditMemo.ClipQpath = Me.OpenFileDialog1.FileName
-            Me.TextBoxCQ.Text = FragAftRev(Me.OpenFileDialog1.FileName, "\")
+            Me.TextBoxCQ.Text = FragAftRev(Replace(Me.OpenFileDialog1.FileName, "/", "\"), "\")
             myStream.Close()
         End If
         Me.Activate()
@@ -446,7 +446,7 @@ Partial Public Class GWB
             ' Same open check and path/name split as for the question clip.
             myStream = Me.OpenFileDialog1.OpenFile()
             ADM.EditMemo.ClipApath = Me.OpenFileDialog1.FileName
-            Me.TextBoxCA.Text = FragAftRev(Me.OpenFileDialog1.FileName, "\")
+            Me.TextBoxCA.Text = FragAftRev(Replace(Me.OpenFileDialog1.FileName, "/", "\"), "\")
             myStream.Close()
         End If
         Me.Activate()

@@ -602,6 +602,8 @@ Partial Public Class GWB
             ' The memo is added to the destination before it is deleted from its current folder.
             msgResults = ADM.CheckAdd(ADM.CopyMoveMemo, -1, MoveToDir, False)
             MessageBox.Show(msgResults, " Adding Memo to " & MoveToDir, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
+            ' The memo leaves its folder only once it is in the other one.
+            If Not msgResults Like "Memo successfully added*" Then Exit Sub
             ADM.DeletedMemo()
             SetStatusAfterModAddDelMemo()
             GWB_refresh("Yes")

@@ -107,6 +107,7 @@ Public Class Mem
                                     Do ' Continue reading lines until a new Question label [Q] is encountered
                                         sCurrentDataLine = swCurrentDataStream.ReadLine
                                         LineCount += 1
+                                        If sCurrentDataLine Is Nothing Then Exit Do
                                         If Trim(sCurrentDataLine) Like "[[]Q]*" Then
                                             'Continue outer loop directly to next Memo
                                             If isGoodMemo(NewMemo) Then cDirMemoFolder.DirMemos.Add(NewMemo)
@@ -182,9 +183,7 @@ Public Class Mem
                             End Try
                         Loop Until sCurrentDataLine Is Nothing
                         swCurrentDataStream.Close()
-                        ' Reaching end of file inside the memo loop appends one more CrLf to the
-                        ' active section, because Trim of Nothing gives "" and matches no tag.
-                        ' This trims it from the last memo's Answer.
+                        ' The end of the file ends the last memo, which is added here.
                         If NewMemo.Answer <> "" Then NewMemo.Answer = NewMemo.Answer.TrimEnd(ControlChars.CrLf.ToCharArray)
                         If isGoodMemo(NewMemo) Then cDirMemoFolder.DirMemos.Add(NewMemo)
 
@@ -614,6 +613,7 @@ Public Class Mem
             If pMemo.QuestImagesClips = currentMemo.QuestImagesClips Then
                 If Passed = True AndAlso MLM Then 'Passed the memory test
                     WorkingMemoDir.DirLR *= CType(MaxLR, Single)
+                    WorkingMemoDir.Passed += 1
                     ' Example with RetentionLevel 90 and Inertia 10: MaxLR is 1.01. For span 4 and
                     ' DirLR 1.0, DirLR becomes 1.01 and the span is Ceiling(4 × 1.01 × 1.5 + 0.5)
                     ' = Ceiling(6.56) = 7. The rate is raised first, so the new rate already
@@ -628,6 +628,7 @@ Public Class Mem
                     pMemo.History = pMemo.History & "✔"
                 ElseIf MLM Then 'failed memory test
                     WorkingMemoDir.DirLR *= CType(MinLR, Single)
+                    WorkingMemoDir.Failed += 1
                     pMemo.ReviewSpan = 1
                     pMemo.Day = TodayCount + pMemo.ReviewSpan
                     pMemo.DayRev = TodayCount
@@ -691,14 +692,13 @@ Public Class Mem
             isGood = False
             addReportError("Answer Templates cannot be more than " & (2000).ToString & " characters.", fMemo.Dir)
         End If
-        ' The duplicate check runs even after a size error, so one memo can add two messages.
+        ' The duplicate check runs even after a size error, so one memo can add two messages. It
+        ' compares QuestImagesClips, so the key is built first.
+        fMemo.buildQuestImagesClips()
         If Not IsUniqueInFolder(fMemo) Then
             isGood = False
             addReportError("Duplicate Memo found (combined Question/Images/Audio).", fMemo.Dir)
         End If
-        ' QuestImagesClips is built only for accepted memos. setReviewDate finds memos by this
-        ' value.
-        If isGood = True Then fMemo.buildQuestImagesClips()
         Return isGood
     End Function
     Public Shared Sub addReportError(ByVal fMessage As String, ByVal MemoFolder As String)
@@ -737,6 +737,12 @@ Public Class Mem
     ''' </summary>
     Public Shared Sub ensureDataSubFoldersAndFiles()
         For Each str As String In MemoDirNames
+            ' At the default location there is nowhere else to switch to: the folder is reported.
+            If Settings.MemoDirsFldrPath = Application.StartupPath + "\Memo Data\" AndAlso Not (Util.TextFilePresent(Settings.MemoDirsFldrPath & str & "\MemoData.txt") _
+                AndAlso Util.DirectoryPresent(Settings.MemoDirsFldrPath & str & "\Memo Images") AndAlso Util.DirectoryPresent(Settings.MemoDirsFldrPath & str & "\Memo Clips")) Then
+                addDataFileErrorMsg(str)
+                Continue For
+            End If
             If Not Util.TextFilePresent(Settings.MemoDirsFldrPath & str & "\MemoData.txt") Then
                 Settings.setMemoDataFldrDefaultValue()
                 fillMemoDirNames()
@@ -830,7 +836,7 @@ Public Class Mem
                 FileErrors &= "ERROR! There are " & (DirsArray.Length).ToString & " Memo Data folders in the MideTix.exe folder, when the maximum allowed is 99. Some folders will not be used." & vbCrLf
                 Exit For
             End If
-            SortedListDirNames.Add(Util.FragAftRev(cDirName, "\"))
+            SortedListDirNames.Add(Util.FragAftRev(Replace(cDirName, "/", "\"), "\"))
         Next
         For DirCounter = 0 To SortedListDirNames.Count - 1
             cDirName = SortedListDirNames(DirCounter).ToString

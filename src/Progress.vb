@@ -273,7 +273,7 @@ Public Class Progress
         For i As Integer = 0 To fArray.Length - 1
             ' File names are kept in the form FragAftRev returns, and that form must match how
             ' ImageQ and ImageA are stored for the comparisons below to find anything.
-            fArray(i) = MideTix.Util.FragAftRev(fArray.GetValue(i).ToString, "\")
+            fArray(i) = MideTix.Util.FragAftRev(Replace(fArray.GetValue(i).ToString, "/", "\"), "\")
         Next
         Dim cMemoDir As MemoDir = ADM.GetMemoDir(pFolder)
         Dim strPicList As String = Delim
@@ -313,7 +313,7 @@ Public Class Progress
     Private Shared Function MissingClips(ByVal pFolder As String) As String
         Dim fClipArray() As String = Directory.GetFiles(Settings.MemoDirsFldrPath & pFolder & "\Memo Clips")
         For i As Integer = 0 To fClipArray.Length - 1
-            fClipArray(i) = MideTix.Util.FragAftRev(fClipArray.GetValue(i).ToString, "\")
+            fClipArray(i) = MideTix.Util.FragAftRev(Replace(fClipArray.GetValue(i).ToString, "/", "\"), "\")
         Next
         Dim cMemoDir As MemoDir = ADM.GetMemoDir(pFolder)
         Dim strClipList As String = Delim
@@ -344,7 +344,7 @@ Public Class Progress
         Dim pName As String
         Dim strPicList As String = Delim
         For Each pName In fArray
-            strPicList &= MideTix.Util.FragAftRev(pName, "\") & Delim
+            strPicList &= MideTix.Util.FragAftRev(Replace(pName, "/", "\"), "\") & Delim
         Next
         ' This Replace is not bounded by delimiters; removing "Thumbs.db" leaves a doubled
         ' delimiter, which the collapse step below turns into nothing visible.
@@ -373,7 +373,7 @@ Public Class Progress
         Dim cName As String
         Dim strClipList As String = Delim
         For Each cName In fClipArray
-            strClipList &= MideTix.Util.FragAftRev(cName, "\") & Delim
+            strClipList &= MideTix.Util.FragAftRev(Replace(cName, "/", "\"), "\") & Delim
         Next
         strClipList = Replace(strClipList, "Thumbs.db", "", , , CompareMethod.Text)
         Dim cMemoDir As MemoDir = ADM.GetMemoDir(pFolder)

@@ -99,6 +99,8 @@ Partial Public Class SortMemoDir
                 x.sortImageA()
             Case rRandom.Checked
                 lblNotice.Text = "New Random Shuffle"
+                ' The shuffle stops once MI.ForMax passes MI.Max, which only a chat turn sets.
+                MI.ForMax = 0 : MI.Max = Math.Max(MI.Max, x.DirMemos.Count)
                 ArrayListShuffle(x.DirMemos)
             Case Else
                 Return

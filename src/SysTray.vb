@@ -11,9 +11,9 @@ Module Mod1
     Public aSysTray As New SysTray
     Public aGWB As New GWB
     Sub Main()
-        ' Show raises Load, which starts everything; the designer sets Opacity 0, Minimized and no
-        ' taskbar button, so this form itself stays unseen.
-        aSysTray.Show()
+        ' The splash fades in and out, then shows the tray form, whose Load starts everything; the
+        ' designer sets Opacity 0, Minimized and no taskbar button, so that form itself stays unseen.
+        Call New BelsaTixLogo().Show()
         ' Application.Run with no form keeps the message loop alive until Application.Exit, so
         ' closing windows does not end the process; the tray Exit item is what calls Exit.
         Application.Run()
@@ -54,6 +54,7 @@ Partial Public Class SysTray
         End If
         Dim thr As System.Threading.Thread = New System.Threading.Thread(AddressOf showProgressBar)
         GWB.PBvisible = True
+        thr.Start()
 
         Settings.readFile()
         If MideTix.Settings.AutoScale Then
