@@ -108,6 +108,20 @@ Public Module TestSupport
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Raises a control's event through its protected On* method, as the user's action would.
+    ''' </summary>
+    Public Sub Raise(ByVal target As Object, ByVal onMethod As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(onMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(target, New Object() {e})
+        Pump()
+    End Sub
+
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Dim r As Object = target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static).Invoke(target, args)
+        Pump()
+        Return r
+    End Function
+
     Public Sub Press(ByVal b As Button)
         Assert.That(b.Visible, [Is].True, b.Name & " should be shown")
         b.PerformClick()
@@ -127,6 +141,7 @@ Public Module TestSupport
     ''' input box, "=text" to type before OK.
     ''' </summary>
     Public Sub Answer(ByVal ParamArray replies() As String)
+        answers.Clear()
         For Each r As String In replies
             answers.Enqueue(r)
         Next
