@@ -299,8 +299,10 @@ Public Class Capital
         Match("Guatemala", "Guatemala City", "", "gt")
         Match("Guernsey", "Saint Peter Port", "", "gk")
         Match("Guinea-Bissau", "Bissau", "", "pu")
-        ' Guinea-Bissau and Equatorial Guinea both contain "Guinea", so they are listed above this
-        ' line.
+        ' Guinea-Bissau, Equatorial Guinea and Papua New Guinea all contain "Guinea", so they are
+        ' listed above this line.
+        Match("Papua", "Port Moresby", "Papua New Guinea", "pp")
+        Match("New Guinea", "Port Moresby", "Papua New Guinea", "pp") ' an inidication to the user to check the proper spelling
         Match("Guinea", "Conakry", "", "gv")
         Match("Guyana", "Georgetown", "", "gy")
         Match("Haiti", "Port-au-Prince", "", "ha")
@@ -340,6 +342,7 @@ Public Class Capital
         Match("Malawi", "Lilongwe", "", "mi")
         Match("Malaysia", "Kuala Lumpur", "", "my")
         Match("Maldives", "Male", "", "mv")
+        Match("Somalia", "Mogadishu", "", "so")
         Match("Mali", "Bamako", "", "ml")
         Match("Malta", "Valletta", "", "mt")
         Match("Isle of Man", "Douglas", "", "im")
@@ -375,12 +378,11 @@ Public Class Capital
         Match("Norfolk Island", "Kingston", "", "nf")
         Match("Mariana Isl", "Saipan", "the Northern Mariana Islands", "cq")
         Match("Norway", "Oslo", "", "no")
+        Match("Romania", "Bucharest", "", "ro")
         Match("Oman", "Muscat", "", "mu")
         Match("Pakistan", "Islamabad", "", "pk")
         Match("Palau", "Koror", "", "ps") ' (office of the president WAS in Melekeok district 
         Match("Panama", "Panama City", "", "pm")
-        Match("Papua", "Port Moresby", "Papua New Guinea", "pp")
-        Match("New Guinea", "Port Moresby", "Papua New Guinea", "pp") ' an inidication to the user to check the proper spelling
         Match("Paraguay", "Asuncion", "", "pa")
         Match("Peru", "Lima", "", "pe")
         Match("Philippines", "Manila", "Philippines", "rp")
@@ -394,7 +396,6 @@ Public Class Capital
         Match("Puerto Rico", "San Juan", "", "rq")
         Match("Qatar", "Doha", "", "qa")
         Match("Reunion", "Saint-Denis", "", "re")
-        Match("Romania", "Bucharest", "", "ro")
         Match("Russia", "Moscow", "", "rs")
         Match("Rwanda", "Kigali", "", "rw")
         Match("Saint Helena", "Jamestown", "", "sh")
@@ -415,7 +416,6 @@ Public Class Capital
         Match("Slovakia", "Bratislava", "", "lo")
         Match("Slovenia", "Ljubljana", "", "si")
         Match("Solomon Islands", "Honiara", "", "bp")
-        Match("Somalia", "Mogadishu", "", "so")
         Match("South Africa", "Pretoria (with Cape Town as legislative center and Bloemfontein as judicial center)", "", "sf")
         Match("Spain", "Madrid", "", "sp")
         Match("Sri Lanka", "Colombo (with Sri Jayewardenepura Kotte as legislative center)", "", "ce")

@@ -27,7 +27,7 @@ Public Class ColorQ
 		' must come after any longer pattern that contains it. For example, "*grapefruit*" sits
 		' before "*grape*" and "*pineapple*" before "*apple*"; swapping either pair would give the
 		' shorter fruit's answer.
-		zColor("*tan*", "The color would be sort of a cream color . . . I think :-)")
+		zColor("* tan[!a-z]*", "The color would be sort of a cream color . . . I think :-)")
 		zColor("*pink*", "That color would be pink . . . maybe :-)")
 		zColor("*green*", "The color would be green . . . maybe :-)")
 		zColor("*red*", "The color would be maybe . . . red?")

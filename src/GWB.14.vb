@@ -50,6 +50,7 @@ Partial Public Class GWB
         LoadBeginTime = Date.Now
         ' Must run before the first MI.Response: it sets today's count and MI.BeginTime.
         Mem.loadInitialValues()
+        BI.loadInitialValues()
         Dim r As Rectangle = Settings.FormRectangle
         If r.X = -1 AndAlso r.Y = -1 Then
             Size = r.Size

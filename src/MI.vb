@@ -150,8 +150,8 @@ Public Class MI
         End If
 
         If Resp = "" Then
-            ' The return value is ignored; only a change to Resp counts as a hit.
-            Call Sexual.Response(UI)
+            ' Sexual returns its reply; an empty one is no hit.
+            Resp = Sexual.Response(UI)
             If Resp <> "" Then
                 ' shrug
                 Call Express.Shrug()
@@ -214,7 +214,6 @@ Public Class MI
                       "we like") _
             Then
                 Resp = DoLike.Response(UI)
-                Exit Function
             End If
         End If
 

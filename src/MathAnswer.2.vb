@@ -378,7 +378,7 @@ ProcessPriorWord:
                     strArray.RemoveAt(i)
                     ubnd -= 1
                     i -= 1
-                ElseIf prevStr = "" AndAlso ubnd > i AndAlso IsNumeric(strArray.Item(i + 1)) Then 'a leading minus sign needs a number right after it to be an implicit minus times a positive number.
+                ElseIf prevStr = "" AndAlso ubnd > i AndAlso IsNumeric(strArray.Item(i + 1)) AndAlso Not (ubnd > i + 1 AndAlso strArray.Item(i + 2).ToString = "from") Then 'a leading minus sign needs a number right after it to be an implicit minus times a positive number.
                     'make the number negative then dump the minus
                     tempTotal = CStr(CDbl(strArray.Item(i + 1)) * -1)
                     strArray.Item(i + 1) = tempTotal
