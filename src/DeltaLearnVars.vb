@@ -34,7 +34,8 @@ Partial Public Class DeltaLearnVars
         btnStopFocusSelect()
     End Sub
 	Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-		MyBase.Dispose()
+		' Close, not Dispose: under Mono a modal form disposed in place leaves its owner disabled.
+		MyBase.Close()
 	End Sub
     Private Sub btnClose_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.MouseEnter
         btnClose.Image = ImageList56x16.Images.Item(1)

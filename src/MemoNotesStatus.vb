@@ -11,7 +11,8 @@ Public Class MemoNotesStatus
 #Region "Form Layout Click/Enter/Leave/Load"
 
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        Me.Dispose()
+        ' Close, not Dispose: under Mono a modal form disposed in place leaves its owner disabled.
+        Me.Close()
     End Sub
 
     Private Sub btnClose_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.MouseEnter

@@ -43,7 +43,8 @@ Partial Public Class SortMemoDir
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        Me.Dispose()
+        ' Close, not Dispose: under Mono a modal form disposed in place leaves its owner disabled.
+        Me.Close()
     End Sub
 
     Private Sub btnClose_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.MouseEnter

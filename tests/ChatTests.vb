@@ -77,7 +77,7 @@
     <Test> Public Sub GuessTheNumber()
         Assert.That(Say("play guess the number"), Does.StartWith("Yes, we can play guess-the-number"))
         Dim r As String = Say("50")
-        Assert.That(r, Does.Contain("50").And.Contain("guess").IgnoreCase)
+        Assert.That(r, Does.Contain("50").And.Match("(?i)so far|win"))
         Assert.That(Say("hello"), Does.Contain("could not see a number"))
         Assert.That(Say("I quit"), Does.StartWith("Okay, we can quit"))
         Assert.That(Say("what is 2 plus 2"), Does.Contain("is equal to 4"))

@@ -18,6 +18,13 @@ Public Module TestSupport
         Dim settingsFile As String = Path.Combine(Application.StartupPath, "Program Data", "User Settings.binary")
         If File.Exists(settingsFile) Then File.Delete(settingsFile)
         Settings.readFile()
+        Dim ella As String = Path.Combine(Application.StartupPath, "Program Data", "Ella Images")
+        If Not Directory.Exists(ella) Then
+            Directory.CreateDirectory(ella)
+            For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Program Data", "Ella Images"))
+                File.Copy(f, Path.Combine(ella, Path.GetFileName(f)))
+            Next
+        End If
         DataRoot = Path.Combine(Path.GetTempPath(), "midetix-" & Guid.NewGuid().ToString("N"), "Memo Data") & "/"
         Directory.CreateDirectory(DataRoot)
         Settings.MemoDirsFldrPath = DataRoot
@@ -160,24 +167,39 @@ Public Module TestSupport
         End If
         For Each f As Form In Application.OpenForms
             If Not f.Modal Then Continue For
-            Dim reply As String = answers.Dequeue()
             DialogTexts.Add(AllText(f))
-            If reply.StartsWith("=") Then
-                For Each c As Control In AllControls(f)
-                    If TypeOf c Is TextBox Then c.Text = reply.Substring(1)
-                Next
-                reply = "OK"
-            End If
-            For Each c As Control In AllControls(f)
-                If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = reply Then
-                    CType(c, Button).PerformClick()
-                    Return
-                End If
+            For Each action As String In answers.Dequeue().Split(","c)
+                If Not act(f, action) Then f.Close()
             Next
-            f.Close()
             Return
         Next
     End Sub
+
+    ''' <summary>
+    ''' "=text" types into the box's text boxes and presses OK; "Name=text" types into one
+    ''' control; "#Name" checks a radio button or presses a button; else a button's caption.
+    ''' </summary>
+    Private Function act(ByVal f As Form, ByVal action As String) As Boolean
+        If action.StartsWith("=") Then
+            For Each c As Control In AllControls(f)
+                If TypeOf c Is TextBox Then c.Text = action.Substring(1)
+            Next
+            action = "OK"
+        End If
+        For Each c As Control In AllControls(f)
+            If action.Contains("=") AndAlso c.Name = action.Split("="c)(0) Then
+                c.Text = action.Split("="c)(1)
+                Return True
+            ElseIf action = "#" & c.Name AndAlso TypeOf c Is RadioButton Then
+                CType(c, RadioButton).Checked = True
+                Return True
+            ElseIf TypeOf c Is Button AndAlso (action = "#" & c.Name OrElse c.Text.Replace("&", "") = action) Then
+                CType(c, Button).PerformClick()
+                Return True
+            End If
+        Next
+        Return False
+    End Function
 
     Private Function AllControls(ByVal c As Control) As List(Of Control)
         Dim all As New List(Of Control)
