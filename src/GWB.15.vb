@@ -403,6 +403,8 @@ Partial Public Class GWB
                     If clickFirstVisible(btnPrevious) Then Return True
                 Case Keys.Decimal
                     If clickFirstVisible(btnFail) Then Return True
+                Case Keys.Control Or Keys.S
+                    If clickFirstVisible(btnSaveMemo) Then Return True
                 Case Keys.F11
                     showBrowsedMemoList()
                     Return True

@@ -28,10 +28,12 @@
 
     <Test> Public Sub ChatTurnShowsBothLinesAndContinueLeavesChat()
         Assert.That(w.MemoBox.Text, Does.Contain("my friend:  I am back.").And.Contain("Ella:  Hello, my name is Ella."))
+        Say("a lot")
+        Dim plain As Image = w.myEllaPic.EllaPicBox.Image
         Assert.That(Say("knock knock"), [Is].EqualTo("Who's there?"))
         Assert.That(w.MemoBox.Text, Does.Contain("Ella:  Who's there?"))
-        Assert.That(w.myEllaPic.EllaPicBox.Image, [Is].Not.Null)
         Assert.That(Express.Emotion, [Is].EqualTo("Curious"))
+        Assert.That(w.myEllaPic.EllaPicBox.Image, [Is].Not.Null.And.Not.SameAs(plain))
         Press(w.btnContinue)
         Assert.That(w.btnYes.Visible, [Is].True)
         Assert.That(Status.Now, [Is].EqualTo(Status.s.ProcessIntroResp))

@@ -82,8 +82,19 @@ Public Module TestSupport
     Public Function Window() As GWB
         Dim w As GWB = Mod1.aGWB
         If Not started Then
+            ' As Mod1.Main starts the program: the splash, then the tray form's Load, which
+            ' fades the main window in behind the loading dialog.
             started = True
-            w.Show()
+            GWB.PBvisible = True
+            ' The test host runs under mono beside the runner, which the start warns about.
+            If Mod1.aSysTray.PrevInstance() Then Answer("OK")
+            Dim splash As New BelsaTixLogo
+            splash.Show()
+            Dim until As Date = Date.Now.AddSeconds(15)
+            While (GWB.PBvisible OrElse Not w.Visible) AndAlso Date.Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            End While
         Else
             Mem.loadInitialValues()
             Status.Intro()

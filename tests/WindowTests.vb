@@ -20,6 +20,10 @@ Imports System.IO
         Assert.That(w.RegisterMenu.Visible, [Is].True)
         Assert.That(w.MenuBox.Text, Does.Contain("NOT REGISTERED"))
         Assert.That(w.LoadEndTime, [Is].GreaterThanOrEqualTo(w.LoadBeginTime))
+        Assert.That(w.myEllaPic.Visible AndAlso w.myEllaPic.Left = w.Right, [Is].True)
+        For Each f As Form In Application.OpenForms
+            Assert.That(TypeOf f Is ProgressBar OrElse TypeOf f Is BelsaTixLogo, [Is].False, f.Name)
+        Next
     End Sub
 
     <Test> Public Sub LearnNewMemosWithElla_AddAndSkip()
@@ -189,7 +193,18 @@ Imports System.IO
         Assert.That(w.MemoPic.Visible, [Is].False)
         Press(w.btnShowImageAgain)
         Assert.That(w.MemoPic.Visible, [Is].True)
-        Assert.That(Progress.FileTest(), Does.Not.Contain("penguin.png"))
+        w.ImageMenuShow.PerformClick()
+        Pump()
+        Dim viewer As ShowImage = Application.OpenForms.OfType(Of ShowImage)().Single()
+        Assert.That(viewer.ImageBox.Image.Height, [Is].EqualTo(30))
+        viewer.Close()
+        Answer("=emperor.png")
+        w.cmImageRename.PerformClick()
+        Pump()
+        Assert.That(File.Exists(DataRoot & "Birds/Memo Images/emperor.png"), [Is].True)
+        Reload()
+        Assert.That(MemoAt("Birds", 1).ImageQ, [Is].EqualTo("emperor.png"))
+        Assert.That(Progress.FileTest(), Does.Not.Contain("emperor.png"))
     End Sub
 
 End Class
