@@ -54,7 +54,6 @@ Partial Public Class SysTray
         End If
         Dim thr As System.Threading.Thread = New System.Threading.Thread(AddressOf showProgressBar)
         GWB.PBvisible = True
-        thr.Start()
 
         Settings.readFile()
         If MideTix.Settings.AutoScale Then

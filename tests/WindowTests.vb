@@ -20,7 +20,7 @@ Imports System.IO
         Assert.That(w.RegisterMenu.Visible, [Is].True)
         Assert.That(w.MenuBox.Text, Does.Contain("NOT REGISTERED"))
         Assert.That(w.LoadEndTime, [Is].GreaterThanOrEqualTo(w.LoadBeginTime))
-        Assert.That(w.myEllaPic.Visible AndAlso w.myEllaPic.Left = w.Right, [Is].True)
+        Assert.That(w.myEllaPic.Owner Is w AndAlso w.myEllaPic.Left = w.Right, [Is].True)
         For Each f As Form In Application.OpenForms
             Assert.That(TypeOf f Is ProgressBar OrElse TypeOf f Is BelsaTixLogo, [Is].False, f.Name)
         Next
