@@ -1,4 +1,4 @@
-Option Compare Text
+﻿Option Compare Text
 Option Strict Off
 Option Explicit On
 
@@ -260,7 +260,13 @@ Partial Public Class GWB
         f.Text = " " & chart.GraphPane.Title.Text & "  (Esc closes)"
         f.Size = New Size(640, 440)
         f.KeyPreview = True
-        AddHandler f.KeyDown, Sub(s As Object, k As KeyEventArgs) If k.KeyCode = Keys.Escape Then f.Close()
+        ' Handled keeps the Esc from the chart control's own KeyDown, which would run on the
+        ' control that the close has disposed.
+        AddHandler f.KeyDown, Sub(s As Object, k As KeyEventArgs)
+                                  If k.KeyCode <> Keys.Escape Then Return
+                                  k.Handled = True
+                                  f.Close()
+                              End Sub
         f.Controls.Add(chart)
         f.Show(Me)
     End Sub

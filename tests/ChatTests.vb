@@ -78,9 +78,9 @@
 
     <Test> Public Sub GuessTheNumber()
         Assert.That(Say("play guess the number"), Does.StartWith("Yes, we can play guess-the-number"))
-        Dim r As String = Say("50")
-        Assert.That(r, Does.Match("(?i)50 is too|win"))
         Assert.That(Say("hello"), Does.Contain("could not see a number"))
+        ' The secret number is 1 to 99, so 100 never wins and the game goes on.
+        Assert.That(Say("100"), Does.Match("100 is too (high|large|big)"))
         Assert.That(Say("I quit"), Does.StartWith("Okay, we can quit"))
         Assert.That(Say("what is 2 plus 2"), Does.Contain("is equal to 4"))
     End Sub

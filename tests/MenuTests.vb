@@ -158,7 +158,10 @@ Imports System.Reflection
         Pump()
         Dim chart As Form = Application.OpenForms(Application.OpenForms.Count - 1)
         Assert.That(chart.Text, Does.Contain("Scheduled review dates"))
-        Raise(chart, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+        ' Esc along a key press's path: the form's KeyPreview first, then the chart control's own keys.
+        Dim zed As Control = chart.Controls(0)
+        Dim m As Message = Message.Create(zed.Handle, Util.WM_KEYDOWN, New IntPtr(Keys.Escape), IntPtr.Zero)
+        CallPrivate(zed, "WndProc", m)
         Assert.That(Application.OpenForms.Count, [Is].EqualTo(before))
         FolderItem(w.RevSpanHdrMenu, "Capitals").PerformClick()
         Pump()
