@@ -106,6 +106,8 @@ Partial Public Class GWB : Inherits System.Windows.Forms.Form
     TextBoxSearch.Text = "I am back."
     InitializeTimerCursor()
     Status.Chat()
+    ' The chat starts on an empty memo box, not below the last memo shown.
+    MemoBox.Clear()
     setSearchPanel4Chat()
     initiateSearch()
   End Sub

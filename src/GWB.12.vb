@@ -107,8 +107,9 @@ Partial Public Class GWB
     Private Sub TextBoxSearch_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxSearch.KeyPress
         TextBoxSearch.BackgroundImage = ImageList158x16.Images(5)
         ' Enter arrives as a carriage-return KeyChar. Only that key starts a search, while every
-        ' key sets the highlight background.
+        ' key sets the highlight background. Handled keeps the Enter out of the box.
         If e.KeyChar <> Microsoft.VisualBasic.ChrW(Keys.Return) Then Exit Sub
+        e.Handled = True
         initiateSearch()
     End Sub
 
@@ -290,9 +291,10 @@ Partial Public Class GWB
     Private Sub hideMemoPanel()
         MemoPanel.Visible = False
         MemoBox.Visible = False
-        ' The picture is hidden here, but showMemoPanel does not show it again. Only a successful
-        ' image load in showQuestion makes it visible.
+        ' The picture and the clip bar are hidden here, but showMemoPanel does not show them
+        ' again. Only a successful load in showQuestion or showQandA makes them visible.
         MemoPic.Visible = False
+        CtlPlayer1.Visible = False
     End Sub
 
 #End Region

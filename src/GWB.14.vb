@@ -241,6 +241,8 @@ Partial Public Class GWB
             MIText.Text = r
             Return
         End If
+        ' A memo step closes the help or buy panel, which would lie over the memo's buttons.
+        If Status.Now <> Status.s.Intro Then AllMenuClosedReady()
         Select Case Status.Now
             Case Status.s.ProcessIntroResp
                 If cmd = "no" Then
@@ -286,6 +288,9 @@ Partial Public Class GWB
                     GWB_refresh("")
                     Return
                 End If
+                ' Another memo: the last one's picture and clip bar go first.
+                hideMemoPanel()
+                MemoPicOrigImagePath = ""
                 showQuestion(m)
                 MemoBox.BackColor = ColorTranslator.FromHtml("237,237,237")
                 MIText.Text = "Memo " & boxScan.Text & "." & " Ready for the answer?"
@@ -335,6 +340,7 @@ Partial Public Class GWB
     ''' Due reviews come first, then new memos; when neither is left the session is complete.
     ''' </summary>
     Private Sub nextLearningMemo()
+        hideMemoPanel()
         restoreMemoBoxColors()
         MemoPicOrigImagePath = ""
         If Mem.PendingMLM(Mem.cLearnD) > 0 Then
@@ -402,14 +408,19 @@ Partial Public Class GWB
             Case Status.s.MySkippedMemosScanQ : Return Mem.NextSkippedMrev("", Mem.MemoIndexScan)
             Case Status.s.MemosNotLearnedScanQ : Return Mem.NextNMrev("", Mem.MemoIndexScan)
             Case Status.s.TodayScanQ : Return Mem.NextMRevToday("", Mem.MemoIndexScan)
-            Case Status.s.SearchScanQ : Return CType(Mem.SearchResultMemos(Mem.MemoIndexScan - 1), Memo)
+            Case Status.s.SearchScanQ
+                ' The results are copies, so the memo is read again from its folder, where
+                ' learning or skipping it changed it.
+                Dim found As Memo = CType(Mem.SearchResultMemos(Mem.MemoIndexScan - 1), Memo)
+                Dim i As Integer = ADM.GetMemoDirPosition(found)
+                Return If(i < 0, found, CType(ADM.GetMemoDir(found.Dir).DirMemos(i), Memo))
             Case Else : Return CType(ADM.GetMemoDir(Mem.cScanD).DirMemos(Mem.MemoIndexScan), Memo)
         End Select
     End Function
 
     ''' <summary>
     ''' Back to the question step of what is going on: a scan shows its question again, a
-    ''' learning session fetches its next memo, and chat ends.
+    ''' learning session fetches its next memo, and chat and the start screen go back to Intro.
     ''' </summary>
     Public Sub SetStatusAfterModAddDelMemo()
         Select Case Status.Now
@@ -418,7 +429,7 @@ Partial Public Class GWB
                 Status.Now = Status.Now - 1
             Case Status.s.MyLearnedMemosScanQ, Status.s.MySkippedMemosScanQ, Status.s.MemosNotLearnedScanQ, _
                  Status.s.SearchScanQ, Status.s.MemoDirScanQ, Status.s.TodayScanQ, Status.s.Intro
-            Case Status.s.Chat
+            Case Status.s.Chat, Status.s.ProcessIntroResp
                 Status.Intro()
             Case Else
                 Status.ProcessIntroResp()

@@ -222,6 +222,8 @@ Imports System.Reflection
         Press(w.btnShowAnswer)
         Press(w.btnPlaySoundAgain)
         Assert.That(GWB.ErrorBox_Text, [Is].Empty)
+        Press(w.btnPrevious)
+        Assert.That(w.CtlPlayer1.Visible, [Is].False, "memo 1 has no clip")
     End Sub
 
     <Test> Public Sub TrayHideRestoreAndEllaFollowsTheWindow()
