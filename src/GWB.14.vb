@@ -344,13 +344,14 @@ Partial Public Class GWB
         restoreMemoBoxColors()
         MemoPicOrigImagePath = ""
         If Mem.PendingMLM(Mem.cLearnD) > 0 Then
+            Status.GiveMLAnswer()
             showQuestion(Mem.NextMLrev(Mem.cLearnD))
             boxScan.Text = (ADM.GetMemoDirPosition(ADM.cDM) + 1).ToString
             MIText.Text = Mem.PendingMLM(Mem.cLearnD).ToString & " Memos to review." & " Ready to see the Answer?"
             btnShowAnswer.Visible = True
             btnShowAnswer.Select()
-            Status.GiveMLAnswer()
         ElseIf Mem.AllMemosNoXn(Mem.cLearnD) > 0 Then
+            Status.ProcessNMResp()
             showQuestion(Mem.NextNMrev(Mem.cLearnD))
             boxScan.Text = (ADM.GetMemoDirPosition(ADM.cDM) + 1).ToString
             MIText.Text = "A new Memo: Add it to learn it, or Skip it." & " Ready for the answer?"
@@ -358,7 +359,6 @@ Partial Public Class GWB
             btnAdd.Visible = True
             btnSkip.Visible = True
             btnShowAnswer.Select()
-            Status.ProcessNMResp()
         Else
             finishSession("All done, " & Settings.UserName & "!  No Memos are waiting for review or learning now.", True)
         End If

@@ -388,9 +388,9 @@ Partial Public Class GWB
         If msg.Msg = WM_KEYDOWN Or msg.Msg = WM_SYSKEYDOWN Then
             Select Case keyData
                 Case Keys.Shift Or Keys.Space
-                    If clickFirstVisible(btnYes, btnAdd, btnPass, btnShowAnswer, btnContinue) Then Return True
+                    If clickFirstVisible(btnYes, btnAdd, btnPass, btnShowAnswer, btnContinue) Then spaceStepTaken = True : Return True
                 Case Keys.Control Or Keys.Space
-                    If clickFirstVisible(btnNo, btnSkip, btnFail, btnShowAnswer, btnContinue) Then Return True
+                    If clickFirstVisible(btnNo, btnSkip, btnFail, btnShowAnswer, btnContinue) Then spaceStepTaken = True : Return True
                 Case Keys.Enter
                     If Not (TypeOf ActiveControl Is TextBoxBase OrElse TypeOf ActiveControl Is ButtonBase OrElse ActiveControl Is RTBE) _
                         AndAlso clickFirstVisible(btnYes, btnShowAnswer, btnContinue) Then Return True
@@ -417,6 +417,18 @@ Partial Public Class GWB
             End Select
         End If
         Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
+    ' Set when Shift/Ctrl+Space took a step: the Space key-up of that press then goes to the button
+    ' the step selected, which would click it (Mono clicks a button on a Space key-up alone).
+    Private spaceStepTaken As Boolean
+
+    Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
+        If m.Msg = WM_KEYUP AndAlso spaceStepTaken AndAlso m.WParam.ToInt32 = Keys.Space Then
+            spaceStepTaken = False
+            Return True
+        End If
+        Return MyBase.ProcessKeyPreview(m)
     End Function
 
     ''' <summary>

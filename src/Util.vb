@@ -12,6 +12,7 @@ Public Module Util
 
     Public Const WM_KEYDOWN As Integer = &H100
     Public Const WM_SYSKEYDOWN As Integer = &H104
+    Public Const WM_KEYUP As Integer = &H101
 
 #Region " Pattern tests "
 

@@ -19,6 +19,8 @@ Imports System.Reflection
         Dim m As Message = Message.Create(w.Handle, Util.WM_KEYDOWN, IntPtr.Zero, IntPtr.Zero)
         Dim r As Object = GetType(GWB).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, New Object() {m, k})
         Pump()
+        ' The press ends with the key-up (WM_KEYUP), which reaches the control that now has the focus.
+        If w.ActiveControl IsNot Nothing Then CallPrivate(w.ActiveControl, "WndProc", Message.Create(w.ActiveControl.Handle, Util.WM_KEYUP, New IntPtr(k And Keys.KeyCode), IntPtr.Zero))
         Return CBool(r)
     End Function
 
@@ -171,7 +173,7 @@ Imports System.Reflection
 
     <Test> Public Sub KeysWithNoMenu()
         Assert.That(Key(Keys.Shift Or Keys.Space), [Is].True)
-        Assert.That(w.MemoBox.Text, Does.Contain("France"))
+        Assert.That(w.MemoBox.Text.Contains("France") AndAlso w.btnShowAnswer.Visible, [Is].True)
         Key(Keys.Control Or Keys.Space)
         Assert.That(w.btnFail.Visible, [Is].True)
         Key(Keys.Decimal)
