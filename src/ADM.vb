@@ -27,7 +27,7 @@ Public Class ADM
         pMemo.QuestionRTF = Trim(pMemo.QuestionRTF.TrimEnd(ControlChars.CrLf.ToCharArray))
         pMemo.Answer = pMemo.Answer.TrimEnd(ControlChars.CrLf.ToCharArray)
         pMemo.Answer = pMemo.Answer.TrimEnd(CType(" ", Char))
-        pMemo.Question = pMemo.Question.TrimEnd(ControlChars.CrLf.ToCharArray)
+        pMemo.Question = pMemo.Question.TrimEnd((ControlChars.CrLf & " ").ToCharArray)
         pMemo.Question = pMemo.Question.TrimEnd(CType(" ", Char))
         pFolder = Trim(pFolder)
         pMemo.AnsTemplate = Trim(pMemo.AnsTemplate)
@@ -209,10 +209,14 @@ Public Class ADM
         If Not CtlPlayer.AudioFilePlayable(aPath) Then
             Return "Audio clip missing, corrupted, or otherwise unusable: " & fFileName
         End If
-        If File.Exists(Settings.MemoDirsFldrPath & fFolder & "\Memo Clips\" & fFileName) Then
-        Else
-            File.Copy(aPath, Settings.MemoDirsFldrPath & fFolder & "\Memo Clips\" & fFileName)
-        End If
+        Try
+            If File.Exists(Settings.MemoDirsFldrPath & fFolder & "\Memo Clips\" & fFileName) Then
+            Else
+                File.Copy(aPath, Settings.MemoDirsFldrPath & fFolder & "\Memo Clips\" & fFileName)
+            End If
+        Catch ex As Exception
+            Return "Audio clip missing, corrupted, or otherwise unusable: " & fFileName
+        End Try
         If ClipQuest Then
             fMemo.ClipQ = fFileName
         Else
