@@ -151,7 +151,7 @@ Public Class MemoDir
     End Sub
 
     Public Shadows Sub Dispose()
-        Me.Dispose()
+        Me.DirMemos.Clear()
     End Sub
 
     Public Shadows Sub Clear()
@@ -243,7 +243,7 @@ Public Class MemoDir
 
     Public Shared Function readBinaryFile(ByVal pName As String, ByVal pIndex As Integer) As Boolean
         Try
-            Dim fstream As Stream = File.OpenRead(Settings.MemoDirsFldrPath & pName & "\MemoData.aiv")
+            Using fstream As Stream = File.OpenRead(Settings.MemoDirsFldrPath & pName & "\MemoData.aiv")
             Dim bf As New BinaryFormatter()
             bf.Binder = New FooDeserBinder()
             Dim Assy As String = Assembly.GetExecutingAssembly.FullName
@@ -263,7 +263,7 @@ Public Class MemoDir
                     Exit For
                 End If
             Next
-            fstream.Close()
+            End Using
             Return True
         Catch ex As Exception
             Dim emsg As String = ex.Message
