@@ -81,19 +81,22 @@ Public Class Abuse
         ' The random order makes the first reply not used recently a random pick.
         MathUtil.ArrayListShuffle(sResponse)
         Enumerator = sResponse.GetEnumerator
+        Dim sCheck As String
         Do While Enumerator.MoveNext
             MI.Resp = CType(Enumerator.Current, String)
+            sCheck = Replace(MI.Resp, "[]", "*")
             If MI.Resp Like "*||*" Then
                 ' The wildcard form lets a reply count as recent even when it quoted different
                 ' words before. Every reply passed in here has "||", so sTemp is always set before
                 ' the second log check.
                 sTemp = Replace(MI.Resp, "||", "*")
                 userFrag = Trim(UI)
+                sCheck = Replace(sCheck, "||", LikeEscape(userFrag))
                 MI.Resp = Replace(MI.Resp, "||", userFrag)
             End If
             ' "[]" becomes "*" so a logged reply whose blank was filled in still matches. If every
             ' reply is recent, MI.Resp is left empty.
-            If (BI.ResponseLog Like "*" & (Replace(MI.Resp, "[]", "*") & "*")) Then
+            If (BI.ResponseLog Like "*" & (sCheck & "*")) Then
                 MI.Resp = ""
             ElseIf (BI.ResponseLog Like "*" & (Replace(sTemp, "[]", "*") & "*")) Then
                 MI.Resp = ""
@@ -102,6 +105,18 @@ Public Class Abuse
             If MI.WhileMax > MI.Max Then Exit Do Else MI.WhileMax += 1
         Loop
     End Sub
+
+    Private Shared Function LikeEscape(ByVal s As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In s
+            If c = "["c OrElse c = "?"c OrElse c = "#"c OrElse c = "*"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
 
 
 End Class
