@@ -141,6 +141,7 @@ Public Class ChatUtil
     frag = Replace(frag, " am not", "rnrn", 1, -1, CompareMethod.Text)
     frag = Replace(frag, "URUR", "you are", 1, -1, CompareMethod.Text)
     frag = Replace(frag, "ImIm", "I am", 1, -1, CompareMethod.Text)
+    frag = Replace(frag, " Ella ", " me ", 1, -1, CompareMethod.Text)
     frag = Replace(frag, "UuUu", "you", 1, -1, CompareMethod.Text)
     frag = Replace(frag, "YrYr", "yours", 1, -1, CompareMethod.Text)
     frag = Replace(frag, "Yrsf", "yourself", 1, -1, CompareMethod.Text)
