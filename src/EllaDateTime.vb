@@ -738,27 +738,27 @@ EndNow:
         ' AddMonths carries the year, so "next month" in December gives January of the following
         ' year.
         If UI Like "*this month*" Then
-            UI = Replace(UI, "this month", "MM" & TimeNow.Month.ToString & " " & TimeNow.Year.ToString)
+            UI = Replace(UI, "this month", "MM" & TimeNow.Month.ToString("00") & " " & TimeNow.Year.ToString)
         End If
         If UI Like "*next month*" Then
             AltDate = TimeNow.AddMonths(1)
-            UI = Replace(UI, "next month", "MM" & AltDate.Month & " " & AltDate.Year.ToString)
+            UI = Replace(UI, "next month", "MM" & AltDate.Month.ToString("00") & " " & AltDate.Year.ToString)
         End If
         If UI Like "*last month*" Then
             AltDate = TimeNow.AddMonths(-1)
-            UI = Replace(UI, "last month", "MM" & AltDate.Month.ToString & " " & AltDate.Year.ToString)
+            UI = Replace(UI, "last month", "MM" & AltDate.Month.ToString("00") & " " & AltDate.Year.ToString)
         End If
         If UI Like "*past month*" Then
             AltDate = TimeNow.AddMonths(-1)
-            UI = Replace(UI, "past month", "MM" & AltDate.Month & " " & AltDate.Year.ToString)
+            UI = Replace(UI, "past month", "MM" & AltDate.Month.ToString("00") & " " & AltDate.Year.ToString)
         End If
         If UI Like "*month after next*" Then
             AltDate = TimeNow.AddMonths(2)
-            UI = Replace(UI, "month after next", "MM" & AltDate.Month & " " & AltDate.Year.ToString)
+            UI = Replace(UI, "month after next", "MM" & AltDate.Month.ToString("00") & " " & AltDate.Year.ToString)
         End If
         If UI Like "*month before last*" Then
             AltDate = TimeNow.AddMonths(-2)
-            UI = Replace(UI, "month before last", "MM" & AltDate.Month & " " & AltDate.Year.ToString)
+            UI = Replace(UI, "month before last", "MM" & AltDate.Month.ToString("00") & " " & AltDate.Year.ToString)
         End If
 
         If UI Like "*this year*" Then
