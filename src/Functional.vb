@@ -74,7 +74,7 @@ Public Class Functional
 
 
         If Util.LikeAny(InputSp, "*you prefer*", "*you like*", "*you enjoy*", _
-            "*is better*", "*are better*", "*you fond of*", "*I like*", "we like") Then
+            "*is better*", "*are better*", "*you fond of*", "*I like*", "*we like*") Then
             Output = DoLike.Response(InputSp)
             If Output <> "" Then Return Output
         End If

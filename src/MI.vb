@@ -211,7 +211,7 @@ Public Class MI
                    "*are better*", _
                     "*you fond of*", _
                      "*I like*", _
-                      "we like") _
+                      "*we like*") _
             Then
                 Resp = DoLike.Response(UI)
             End If
