@@ -375,7 +375,7 @@ Partial Public Class GWB
            "Bitmap (.bmp)|*.bmp|" & _
            "CompuServe (.gif)|*.gif|" & _
            "Icon (.ico)|*.ico|" & _
-           "JPEG (.jpg, .jpeg)|*.jpg;.jpeg|" & _
+           "JPEG (.jpg, .jpeg)|*.jpg;*.jpeg|" & _
            "PNG (.png)|*.png|" & _
            "TIFF (.tif)|*.tif|" & _
            "Windows Media File (.wmf)|*.wmf"
@@ -399,7 +399,7 @@ Partial Public Class GWB
            "Bitmap (.bmp)|*.bmp|" & _
            "CompuServe (.gif)|*.gif|" & _
            "Icon (.ico)|*.ico|" & _
-           "JPEG (.jpg, .jpeg)|*.jpg;.jpeg|" & _
+           "JPEG (.jpg, .jpeg)|*.jpg;*.jpeg|" & _
            "PNG (.png)|*.png|" & _
            "TIFF (.tif)|*.tif|" & _
            "Windows Media File (.wmf)|*.wmf"
@@ -504,7 +504,7 @@ Partial Public Class GWB
             ' to "1" fires this handler again; "1" passes, so it does not loop.
             If Not IsNumeric(boxPosition.Text) OrElse _
             boxPosition.Text Like "*.[123456789]*" OrElse _
-            CInt(boxPosition.Text) < 0 Then
+            CDbl(boxPosition.Text) < 0 OrElse CDbl(boxPosition.Text) > Integer.MaxValue Then
                 boxPosition.Text = "1"
                 MessageBox.Show("Only integers 0 to 9999 are allowed" & vbNewLine & _
                 "as locations for Memo positions.", " Invalid Number Entry ", _
