@@ -373,11 +373,11 @@ Partial Public Class GWB : Inherits System.Windows.Forms.Form
                               Handles boxScan.TextChanged
     ' An empty box is allowed, so the user can clear it before typing a new number.
     If boxScan.Text = "" Then Exit Sub
-    ' OrElse stops at the first failing test, so CInt only runs on numeric text. The Like pattern
+    ' OrElse stops at the first failing test, so CDbl only runs on numeric text. The Like pattern
     ' rejects a point followed by a nonzero digit. For example, "3.5" is rejected, while "3.0"
-    ' passes and CInt gives 3. Negative numbers fail the last test.
+    ' passes and CDbl gives 3. Negative numbers fail the last test.
     If Not IsNumeric(boxScan.Text) OrElse boxScan.Text _
-        Like "*.[123456789]*" OrElse CInt(boxScan.Text) < 0 Then
+        Like "*.[123456789]*" OrElse CDbl(boxScan.Text) < 0 Then
       ' Setting the text raises TextChanged again. "0" passes every test, so the handler does not
       ' loop.
       boxScan.Text = "0"

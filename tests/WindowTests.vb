@@ -95,6 +95,7 @@ Imports System.IO
         Press(w.btnNext)
         Press(w.btnNext)
         Assert.That(w.boxScan.Text, [Is].EqualTo("3"))
+        w.boxScan.Text = "99999999999"
         w.boxScan.Text = "1"
         CallPrivate(w, "boxScan_KeyPress", w.boxScan, New KeyPressEventArgs(ChrW(13)))
         Assert.That(w.MemoBox.Text, Does.Contain("France"))
@@ -160,6 +161,9 @@ Imports System.IO
         Assert.That(w.RTBE.Visible, [Is].True)
         w.RTBE.Quest.Text = "Fastest bird?"
         w.RTBE.Ans.Text = "Peregrine falcon"
+        Answer("OK")
+        w.boxPosition.Text = "99999999999"
+        Assert.That(w.boxPosition.Text, [Is].EqualTo("1"))
         w.RadioBegin.Checked = True
         w.btnSaveMemo.PerformClick()
         Assert.That(w.LblNewMemo.Text, Does.StartWith("Memo successfully added"))
