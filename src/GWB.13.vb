@@ -136,8 +136,6 @@ Partial Public Class GWB
             If AnyLetters(reverseQuestion) Then reverseQuestion = NoPunc(
             reverseQuestion)
 
-            reverseQuestion = NoPunc(reverseQuestion)
-
             If userAns = reverseQuestion Then
                 setBoxAnswerCorrectFormat()
 
