@@ -186,7 +186,7 @@ Public Class GetInfo
                 If ProfaneResp = "" Then
                     ' Any reply other than "yes", including "maybe" or no match, keeps the stored
                     ' year.
-                    If ExtractYesNo(UserInput) = "yes" Then
+                    If ExtractYesNo(UserInput) = "yes" AndAlso Trim(BI.TempInfo) <> "" Then
                         BI.YearBorn = BI.TempInfo
                         If BI.YearBorn > CInt(Format(Now, "yyyy")) Then
                             fResponse = BI.YearBorn & "?  Cool . . . perhaps you have been to the Restaurant at the End of the Universe :-)"
@@ -514,7 +514,7 @@ Public Class GetInfo
         ExtractBirth = fTemp
         ExtractBirth = EndWithOutPunc(ExtractBirth)
         ' This conversion is the numeric test: a failure jumps to L0.
-        iTemp = CInt(fTemp)
+        iTemp = CInt(ExtractBirth)
         Exit Function
 L0:
         Return ""
@@ -531,7 +531,7 @@ L0:
         '   Assume that UI has already trapped for length and profanity
         UI = NoPunc(UI)
         UI = Trim(UI)
-        If UI Like "*i am*" Then
+        If UI Like "*i am*" AndAlso Not (UI Like "*divorced*" OrElse UI Like "*widowed*" OrElse UI Like "*engaged*") Then
             ExtractMarital = "married"
         End If
         If ExtractYesNo(UI) = "yes" Then
