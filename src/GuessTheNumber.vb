@@ -26,9 +26,14 @@ Public Class GuessTheNumber
         ' can never be a guess.
         Do
             If MathUtil.extNum(Util.Word1(fUserInput)) <> "" Then
-                ' CInt raises an overflow error for digits beyond the Integer range.
-                fGuess = CInt(MathUtil.extNum(Util.Word1(fUserInput)))
-            Else
+                ' Digits beyond the Integer range count as no number.
+                Try
+                    fGuess = CInt(MathUtil.extNum(Util.Word1(fUserInput)))
+                Catch ex As OverflowException
+                    fGuess = 0
+                End Try
+            End If
+            If fGuess = 0 Then
                 fUserInput = Util.FragAft(fUserInput, Util.Word1(fUserInput))
                 If fUserInput = "" Then Exit Do
             End If
