@@ -385,7 +385,7 @@ ProcessPriorWord:
                     strArray.RemoveAt(i)
                     ubnd -= 1
                     i -= 1
-                ElseIf prevStr = "minus" AndAlso ubnd > i AndAlso strArray.Item(i + 1).ToString = "minus" Then 'two contiguous minus signs
+                ElseIf (IsOperator(prevStr) OrElse prevStr = "") AndAlso ubnd > i AndAlso strArray.Item(i + 1).ToString = "minus" Then 'two contiguous minus signs
                     strArray.RemoveAt(i + 1)
                     strArray.RemoveAt(i)
                     ubnd -= 2
@@ -521,8 +521,8 @@ ProcessPriorWord:
 
                 'solve log base 10
                 If prevStr = "log" Then
-                    If CDbl(wword) < 0 Then
-                        wAnswer = "Hey []!  You cannot take the base ten log of a negative number.  That just isn't allowed."
+                    If CDbl(wword) <= 0 Then
+                        wAnswer = "Hey []!  You cannot take the base ten log of zero or a negative number.  That just isn't allowed."
                         GoTo answerprep
                     End If
                     wComment &= "My logarithms are base ten unless you specify ""natural log"" or ""base e log"" or ""ln""  "
@@ -532,8 +532,8 @@ ProcessPriorWord:
                     ubnd -= 1
                     i -= 1
                 ElseIf prevStr = "ln" Then
-                    If CDbl(wword) < 0 Then
-                        wAnswer = "Hey []!  You cannot take the natural log of a negative number.  That just isn't allowed."
+                    If CDbl(wword) <= 0 Then
+                        wAnswer = "Hey []!  You cannot take the natural log of zero or a negative number.  That just isn't allowed."
                         GoTo answerprep
                     End If
                     tempTotal = CStr(Math.Log(CDbl(wword)))
@@ -574,7 +574,9 @@ ProcessPriorWord:
                     ubnd -= 1
                     i -= 1
                 ElseIf prevStr = "cbrt" Then
-                    tempTotal = CStr(CDbl(wword) ^ 0.333333333333)
+                    Dim cbrtVal As Double = Math.Abs(CDbl(wword)) ^ (1.0 / 3.0)
+                    If Math.Round(cbrtVal) ^ 3 = Math.Abs(CDbl(wword)) Then cbrtVal = Math.Round(cbrtVal)
+                    tempTotal = CStr(Math.Sign(CDbl(wword)) * cbrtVal)
                     strArray.Item(i - 1) = tempTotal
                     strArray.RemoveAt(i)
                     ubnd -= 1
