@@ -187,7 +187,7 @@ Partial Public Class MathAnswer
         j = 0
         Do Until j > i
             myword = mlist(j).ToString
-            If IsNumeric(myword) And j > i Then
+            If IsNumeric(myword) And j < i Then
                 myword = mlist(j + 1).ToString()
                 If IsNumeric(myword) Then
                     If myword.Length < mlist(j).ToString.Length Then
@@ -195,7 +195,7 @@ Partial Public Class MathAnswer
                             myword = CStr(CDbl(mlist(j).ToString) + CDbl(myword))
                             flag = myword
                             mlist(j + 1) = myword
-                            mlist.RemoveAt(j - 1)
+                            mlist.RemoveAt(j)
                             i = i - 1
                             j = j - 1
                         End If
