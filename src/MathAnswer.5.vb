@@ -349,6 +349,8 @@ Partial Public Class MathAnswer
         'Handle times word
         ' fifteen times sixteen
 
+        Dim LastIdx As Integer = 0
+
         LastNum = "" : LastB4Numb = ""
         Max = WordArray.Count - 1
         Numb = 0
@@ -363,14 +365,15 @@ Partial Public Class MathAnswer
                             "which reaches 10 to the power of 308, either positive or negative."
                     End If
                     Response = CStr(CDbl(LastNum) * CDbl(WordArray(Numb)))
-                    WordArray(Numb - 2) = Response
+                    WordArray(LastIdx) = Response
                     WordArray.RemoveAt(Numb)
                     WordArray.RemoveAt(Numb - 1)
                     LastNum = "" : LastB4Numb = ""
                     Max = Max - 2
-                    Numb = Numb - 2
+                    Numb = LastIdx
                 Else
                     LastNum = WordArray(Numb).ToString
+                    LastIdx = Numb
                 End If
             ElseIf CStr(WordArray(Numb).ToString) = "timesPrior" AndAlso LastNum <> "" Then
                 LastB4Numb = "found"
