@@ -112,9 +112,9 @@ Partial Public Class MathAnswer
         UI = Replace(UI, "to the one-tenth power", "power tenth")
         UI = Replace(UI, "to the one-eleventh power", "power eleventh")
         UI = Replace(UI, "to the one-twelfth power", "power twelfth")
-        UI = Replace(UI, "to the zero", "power 0")
         UI = Replace(UI, "to the zeroth", "power 0")
         UI = Replace(UI, "to the zeroeth", "power 0")
+        UI = Replace(UI, "to the zero", "power 0")
         UI = Replace(UI, "to the first", "power 1")
         UI = Replace(UI, "to the second", "power 2")
         UI = Replace(UI, "to the third", "power 3")
@@ -141,9 +141,9 @@ Partial Public Class MathAnswer
         ' "to the power of" must go before the bare "to the", which would otherwise leave "power
         ' power of".
         UI = Replace(UI, "to the power of", "power")
+        UI = Replace(UI, "to the exponent of", "power")
         UI = Replace(UI, "to the", "power")
         UI = Replace(UI, "power of", "power")
-        UI = Replace(UI, "to the exponent of", "power")
         UI = Replace(UI, "exponent of", "power")
         ' Must go before the "x" rule, which would otherwise split "exponent" into "e times
         ' ponent".
@@ -157,8 +157,9 @@ Partial Public Class MathAnswer
         UI = Replace(UI, "notta", "0")
         UI = Replace(UI, "nothing", "0")
         UI = Replace(UI, "zero", "0")
-        ' Only the stem is matched, so "infinite" and "infinity" are both caught, and the letters
-        ' after the stem stay in the text.
+        ' "infinite" is matched whole so its final "e" is not later read as a constant. Otherwise
+        ' only the stem is matched, and the letters after the stem stay in the text.
+        UI = Replace(UI, "infinite", " 9639201649 ")
         UI = Replace(UI, "infinit", " 9639201649 ")
         UI = Replace(UI, "couple", "2")
         UI = Replace(UI, "baker's dozen", "13.00")
@@ -170,6 +171,8 @@ Partial Public Class MathAnswer
         UI = Replace(UI, "gross", "144.00")
         UI = Replace(UI, "-grand", " 1000")
         UI = Replace(UI, "grand", "1000")
+        ' Must go before the standalone e rules, which would otherwise turn its "e" into a number.
+        UI = Replace(UI, "base e log", " ln ")
         ' e and pi are matched only as standalone tokens, so letters inside words are untouched.
         ' This relies on the padding added at the start. The punctuation variants consume a
         ' trailing ".", "!" or "?".
@@ -199,7 +202,7 @@ Partial Public Class MathAnswer
         UI = Replace(UI, "-thousandths", " .001 ")
         UI = Replace(UI, "-millionths", " .000,001 ")
         UI = Replace(UI, "-billionths", " .000,000,001 ")
-        UI = Replace(UI, "-trillionths", " .000,000,001 ")
+        UI = Replace(UI, "-trillionths", " .000,000,000,001 ")
         UI = Replace(UI, "halves", " .5 ")
         UI = Replace(UI, "thirds", " .333333333333 ")
         UI = Replace(UI, "fourths", " .25 ")
@@ -216,7 +219,7 @@ Partial Public Class MathAnswer
         UI = Replace(UI, "thousandths", " .001 ")
         UI = Replace(UI, "millionths", " .000,001 ")
         UI = Replace(UI, "billionths", " .000,000,001 ")
-        UI = Replace(UI, "trillionths", " .000,000,001 ")
+        UI = Replace(UI, "trillionths", " .000,000,000,001 ")
         UI = Replace(UI, "-half", " .5 ")
         UI = Replace(UI, "-third", " .333333333333 ")
         UI = Replace(UI, "-fourth", " .25 ")
@@ -233,10 +236,10 @@ Partial Public Class MathAnswer
         UI = Replace(UI, "-thousandth", " .001 ")
         UI = Replace(UI, "-millionth", " .000,001 ")
         UI = Replace(UI, "-billionth", " .000,000,001 ")
-        UI = Replace(UI, "-trillionth", " .000,000,001 ")
+        UI = Replace(UI, "-trillionth", " .000,000,000,001 ")
 
         ' Must go before "half" so that "half a cup" becomes " .5 timesFrac cup".
-        UI = Replace(UI, "half a", " .5 timesFrac")
+        UI = Replace(UI, "half a ", " .5 timesFrac ")
         ' Ordinals must go before the cardinals they contain. Otherwise "sixth" would become "6th"
         ' and "thousandth" would become "1000th".
         UI = Replace(UI, "half", " .5 ")
@@ -255,7 +258,7 @@ Partial Public Class MathAnswer
         UI = Replace(UI, "thousandth", " .001 ")
         UI = Replace(UI, "millionth", " .000,001 ")
         UI = Replace(UI, "billionth", " .000,000,001 ")
-        UI = Replace(UI, "trillionth", " .000,000,001 ")
+        UI = Replace(UI, "trillionth", " .000,000,000,001 ")
 
         ' Plurals must go before the single numbers. Otherwise "sevens" would become "7s" instead
         ' of "timesPrior 7".
@@ -365,8 +368,8 @@ Partial Public Class MathAnswer
         UI = Replace(UI, "subtracting", " minus ")
         UI = Replace(UI, "subtracted", " minus ")
         UI = Replace(UI, "subtract", " minus ")
-        UI = Replace(UI, "sine of", " sine ")
         UI = Replace(UI, "cosine of", " cosine ")
+        UI = Replace(UI, "sine of", " sine ")
         UI = Replace(UI, "tangent of", " tangent ")
         ' The "of" forms go first so the "of" is consumed and not turned into timesFrac later.
         UI = Replace(UI, "square root of", " sqrt ")

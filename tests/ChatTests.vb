@@ -51,6 +51,8 @@
         Assert.That(Say("subtract 4 from 10"), Does.Contain("is equal to 6"))
         Assert.That(Say("what is 5 divided by 0"), Does.Contain("cannot divide by zero"))
         Assert.That(Say("convert 5 miles to kilometers"), Does.Contain("8.04672 kilometers"))
+        Assert.That(Say("what is 3 plus minus minus 5"), Does.Contain("is equal to 8"))
+        Assert.That(Say("what is the cosine of 60"), Does.Contain("is equal to 0.5"))
     End Sub
 
     <Test> Public Sub DatesAndTheTime()
