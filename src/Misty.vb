@@ -398,6 +398,7 @@ Public Class Sexual
         ' "[!t]" is one character other than t in either case, so " sexy " matches and " sext
         ' " does not.
         zSexual("* sex[!t] *", "*masturbat*", "[], I would rather not talk about sex.")
+        zSexual("* sex *", "*masturbat*", "[], I would rather not talk about sex.")
         zSexual("*sperm*", "*jaculat*", "[], I would rather not talk about sex.")
         zSexual("*penis*", "*pecker*", "I would rather not talk about men's ugly stuff.")
         zSexual("*sod off*", "*bollocks*", "I would rather not talk about men's ugly stuff.")
