@@ -67,7 +67,7 @@ Public Class PrepBII
 		' Emoticon entries run only when the text contains one of these characters. A target
 		' listed twice in this block takes only its first mapping, because the first Replace
 		' already removed every match.
-		If Util.LikeAnyStar(fBII, New String() {"$", "~", "^", ";", ":", "=", "{", "}", "-", "_", "/", "\", "<", ">", "(", ")"}) Then
+		If Util.LikeAnyStar(fBII, New String() {"$", "~", "^", ";", ":", "=", "{", "}", "-", "_", "/", "\", "<", ">", "(", ")", "."}) Then
 			PP(" %-) ", " (been staring at screen too long) ")
 			PP(" 8:-) ", " (little girl) ")
 			PP(" :-)8 ", " (big girl) ")
@@ -335,7 +335,7 @@ Public Class PrepBII
 			PP(" <3 ", " (love) ")
 			PP(" <>< ", " (jesus fish) ")
 		End If
-		PP(" [?]4U ", " (question for you) ")
+		PP(" ?4U ", " (question for you) ")
 		' Upper-case keys still match any casing, so " u2 " or " Bf " expand as well. These
 		' entries run on every message, with or without emoticon characters.
 		PP(" 4U ", " (for you) ")
@@ -1399,7 +1399,7 @@ Public Class PrepBII
 		PP(" condolances", " condolences")
 		PP(" conected", " connected")
 		PP(" conferance", " conference")
-		PP(" conscience", " conscious")
+		PP(" conscience", " conscience")
 		PP(" considerite", " considerate")
 		PP(" considerit", " considerate")
 		PP(" consonent", " consonant")
@@ -1513,7 +1513,7 @@ Public Class PrepBII
 		PP("firend", "friend")
 		PP(" firts", " first")
 		PP(" follwo", " follow")
-		PP(" fora", " for a")
+		PP(" fora ", " for a ")
 		PP(" foriegn", " foreign")
 		PP(" forthe", " for the")
 		PP(" forteen", " fourteen")
@@ -1632,8 +1632,8 @@ Public Class PrepBII
 		PP(" itis", " it is")
 		PP(" ititial", " initial")
 		PP(" itnerest", " interest")
-		PP(" its a", " it is a")
-		PP(" its the", " it is the")
+		PP(" its a ", " it is a ")
+		PP(" its the ", " it is the ")
 		PP(" itwas", " it was")
 		PP(" iwill", " I will")
 		PP(" iwll", " will")
@@ -1658,9 +1658,9 @@ Public Class PrepBII
 		PP(" lezbien", " lesbian")
 		PP(" lezbian", " lesbian")
 		PP(" let;s", " let us")
-		PP(" let's her", " lets her")
-		PP(" let's him", " lets him")
-		PP(" let's it", " lets it")
+		PP(" let us her ", " lets her ")
+		PP(" let us him ", " lets him ")
+		PP(" let us it ", " lets it ")
 		PP(" levle", " level")
 		PP(" libary", " library")
 		PP(" libarry", " library")
@@ -1913,8 +1913,8 @@ Public Class PrepBII
 		PP(" thecompany", " the company")
 		PP(" thefirst", " the first")
 		PP(" thegovernment", " the government")
-		PP(" their are", " there are")
-		PP(" their is", " there is")
+		PP(" their are ", " there are ")
+		PP(" their is ", " there is ")
 		PP(" themselfs", " themselves")
 		PP(" themself", " themselves")
 		PP(" thenew", " the new")
@@ -2033,7 +2033,7 @@ Public Class PrepBII
 		PP(" your the ", " you are the ")
 		PP(" your their", " you are their")
 		PP(" your your", " you are your")
-		PP(" you're own ", " your own ")
+		PP(" you are own ", " your own ")
 		PP(" ytou", " you")
 		PP(" yuo", " you")
 		PP(" yur", " your")
