@@ -107,9 +107,12 @@ Public Class Settings
 
             If File.Exists(vFilePath) Then
                 vStream = File.OpenRead(vFilePath)
-                Dim direct As BinaryFormatter = New BinaryFormatter
-                Vars = CType(direct.Deserialize(vStream), SettingsOBJ)
-                vStream.Close()
+                Try
+                    Dim direct As BinaryFormatter = New BinaryFormatter
+                    Vars = CType(direct.Deserialize(vStream), SettingsOBJ)
+                Finally
+                    vStream.Close()
+                End Try
 
             Else
                 ensureUserSettingsFldr()
