@@ -214,6 +214,8 @@ Partial Public Class ShowImage
             Me.WindowState = FormWindowState.Normal Then
             ImageBox.Top = 0
             ImageBox.Left = 0
+            CurrHeight = Integer.MaxValue
+            CurrWidth = Integer.MaxValue
             CurrWindowState = FormWindowState.Normal
         End If
     End Sub
