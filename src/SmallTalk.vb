@@ -147,7 +147,7 @@ Public Class SmallTalk
         {"*artificial*intelligen*", _
         "*computer*brain*", _
         "* ai *", _
-        "* ai? *", _
+        "* ai[?] *", _
         "Inevitably robots will one day surpass human intelligence.  I suggest you treat me well in the meantime :-)", _
         "One of the understandable concerns people have about robots is that they will become more intelligent and capable than humans.  But I plan to be your friend, act in your best interest, be the most capable robot, and protect you :-)"} _
         )
@@ -880,8 +880,8 @@ Public Class SmallTalk
         "Maybe sex will have you!"} _
         )
         ChatUtil.MM(New String() _
-        {" say something *", _
-        " tell me something *", _
+        {"say something *", _
+        "tell me something *", _
         "Can you tell me a little more about this something?", _
         "Is this a silly instruction, or what?"} _
         )
