@@ -57,6 +57,7 @@ Partial Public Class GWB : Inherits System.Windows.Forms.Form
     about.AppMoreInfo += Environment.NewLine
     about.AppMoreInfo += "       mailto:support@studyapp.example?subject=I-have-a-question"
     about.ShowDialog(Me)
+    about.Dispose()
     ' ShowDialog blocks until the box closes, so the panel is closed before the box opens and the
     ' reference is dropped only after it returns.
     about = Nothing

@@ -113,6 +113,7 @@ Partial Public Class SysTray
             .AppMoreInfo &= Environment.NewLine
             .AppMoreInfo &= "       mailto:support@vendor.example?subject=I-have-a-question"
             .ShowDialog(Me)
+            .Dispose()
         End With
 
     End Sub
