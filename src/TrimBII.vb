@@ -37,8 +37,8 @@ Public Class TrimBII
         TT("although *")
         TT("always *")
         TT("among other things *")
-        ' Every occurrence of "and " is removed, not only the leading one: "and you and me"
-        ' becomes "you me".
+        ' Only the leading "and " is removed: "and you and me"
+        ' becomes "you and me".
         TT("and *")
         TT("another question for you *")
         TT("answer the question *")
@@ -105,7 +105,7 @@ Public Class TrimBII
         TT("okay *", "Sure, okay.")
         TT("right *", "Understood.")
         TT("so *", "Interesting logic.")
-        TT(" um *", "Err,")
+        TT("um *", "Err,")
         Return Trim(Input)
     End Function
     ''' <summary>
@@ -116,7 +116,7 @@ Public Class TrimBII
     Private Shared Sub TT(ByVal OldPatt As String, Optional ByVal Remark As String = "")
         If Input Like OldPatt = True Then
             OldPatt = Replace(OldPatt, "*", "")
-            Input = Replace(Input, OldPatt, "")
+            Input = Replace(Input, OldPatt, "", 1, 1)
             ' Any match overwrites the remark, so the last matching pattern wins. A match with no
             ' remark clears it to empty.
             MI.Remark = Remark
