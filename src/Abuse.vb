@@ -8,8 +8,8 @@ Option Compare Text
 ''' </summary>
 Public Class Abuse
     ''' <summary>
-    ''' Shared state reused by every call; y6to6 clears the lists and strings before use, but UI is
-    ''' set only by Response.
+    ''' Shared state reused by every call; PickFreshReply clears the lists and strings before use,
+    ''' but UI is set only by Response.
     ''' </summary>
     Shared userFrag, sTemp, UI As String
     Shared Enumerator As Collections.IEnumerator
@@ -27,7 +27,7 @@ Public Class Abuse
         ' The padding counts toward the length, so trimmed input of 12 characters or fewer takes
         ' this branch; "you suck" (8) becomes 10.
         If Len(UI) < 15 Then
-            y6to6("* *", _
+            PickFreshReply("* *", _
                 """||"" . . . reeeaaallly?", _
                 "Is ""||"" all you can think to say?  Really [], you can do better than that!", _
                 "I was visiting a primate lab when they finally succeeded in getting an ape to speak, and one of the first things he said was, ""||""", _
@@ -37,7 +37,7 @@ Public Class Abuse
                 "[], I believe you meant it when you said, ""||""")
             Express.Concern()
         Else
-            y6to6("* *", _
+            PickFreshReply("* *", _
                 "Now I've heard everything. ""||"" - to quote you exactly.  Where did you come up with THAT one?", _
                 "Because of my legendary generosity, I will assume you really meant it when you said, ""||""", _
                 """||"" you say?  That's it!  I will schedule a whipping for you.", _
@@ -49,7 +49,7 @@ Public Class Abuse
         End If
     End Function
 
-    Private Shared Sub y6to6(ByVal ParamArray Frag() As String)
+    Private Shared Sub PickFreshReply(ByVal ParamArray Frag() As String)
         ' A reply chosen earlier is kept; this helper only fills an empty MI.Resp.
         If MI.Resp <> "" Then Exit Sub
         sPattern.Clear()
