@@ -337,7 +337,7 @@ End Class
 ''' <summary>
 ''' Maps stored type names back onto this program's assembly when it loads saved data.
 ''' </summary>
-Friend Class FooDeserBinder
+Friend Class LocalTypeBinder
     Inherits System.Runtime.Serialization.SerializationBinder
 
     Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type

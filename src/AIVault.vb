@@ -245,7 +245,7 @@ Public Class MemoDir
         Try
             Using fstream As Stream = File.OpenRead(Settings.MemoDirsFldrPath & pName & "\MemoData.aiv")
             Dim bf As New BinaryFormatter()
-            bf.Binder = New FooDeserBinder()
+            bf.Binder = New LocalTypeBinder()
             Dim Assy As String = Assembly.GetExecutingAssembly.FullName
             Dim zMemo As Memo
             Dim zMemoDir As MemoDir
