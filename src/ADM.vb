@@ -230,7 +230,6 @@ Public Class ADM
     ''' </summary>
     Public Shared Function GetMemoDir(ByVal fDir As String) As MemoDir
         For n As Integer = 0 To Mem.MemoDirs.Count - 1
-            Dim xx As String = CType(Mem.MemoDirs(n), MemoDir).Name
             If CType(Mem.MemoDirs(n), MemoDir).Name = fDir Then Return CType(Mem.MemoDirs(n), MemoDir)
         Next
     End Function

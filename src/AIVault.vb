@@ -266,7 +266,6 @@ Public Class MemoDir
             End Using
             Return True
         Catch ex As Exception
-            Dim emsg As String = ex.Message
             Return False
         End Try
     End Function

@@ -45,7 +45,6 @@ Partial Public Class GWB
                 btnHideImage.Visible = True
                 btnShowImageAgain.Visible = False
             Catch ex As Exception
-                Dim zXMsg As String = ex.Message
                 ErrorBox_Text &= "ERROR: " + fDisplayMemo.ImageA
                 ErrorBox_Text &=
                 " image specified by a MemoData.txt or MemoData.aiv file cannot be opened from the Memo Images folder which should be in the " + fDisplayMemo.Dir + " folder." & vbCrLf & vbCrLf

@@ -564,7 +564,7 @@ Partial Public Class GWB
         End If
     End Sub
     Private Sub MoveMemoMenu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoveMemoMenu.Popup
-        Dim Dir As String, NewTitle As String
+        Dim Dir As String
         MoveMemoMenu.MenuItems.Clear()
 
         For Each Dir In Mem.MemoDirNamesSorted
