@@ -293,7 +293,7 @@ ProcessPriorWord:
             If IsNumeric(wword) AndAlso prevStr = "point" AndAlso i >= 2 AndAlso IsNumeric(strArray.Item(i - 2).ToString) Then
 
                 'prepare pre- and post-point strings
-                Dim numOut As String = CStr(strArray.Item(i - 2).ToString)
+                Dim numOut As String = strArray.Item(i - 2).ToString
                 If wword.Chars(0) = "." Then
                     wword = wword.Remove(0, 1)
                 End If

@@ -338,7 +338,7 @@ Partial Public Class MathAnswer
                 Else
                     LastNum = WordArray(Numb).ToString
                 End If
-            ElseIf CStr(WordArray(Numb).ToString) = "timesFrac" AndAlso LastNum <> "" Then
+            ElseIf WordArray(Numb).ToString = "timesFrac" AndAlso LastNum <> "" Then
                 LastB4Numb = "timesFrac"
             End If
             Numb = Numb + 1
@@ -375,7 +375,7 @@ Partial Public Class MathAnswer
                     LastNum = WordArray(Numb).ToString
                     LastIdx = Numb
                 End If
-            ElseIf CStr(WordArray(Numb).ToString) = "timesPrior" AndAlso LastNum <> "" Then
+            ElseIf WordArray(Numb).ToString = "timesPrior" AndAlso LastNum <> "" Then
                 LastB4Numb = "found"
             End If
             Numb = Numb + 1
