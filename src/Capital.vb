@@ -47,13 +47,14 @@ Public Class Capital
 
         ' Eng., Wales, Scot., and N. Ire.
         Match("England", "London", "", "uk")
+        ' "New South Wales" contains "Wales", so it must stay above the Wales line.
+        Match("New South Wales", "Sydney", "", "as")
         Match("Wales", "Cardiff", "", "uk")
         Match("Scotland", "Edinburgh", "", "uk")
         Match("Northern Ireland", "Belfast", "", "uk")
         Match("Ulster", "Belfast", "", "uk")
 
         Match("Australian Capital Territory", "Canberra", "", "as")
-        Match("New South Wales", "Sydney", "", "as")
         Match("Northern Territory", "Darwin", "", "as")
         Match("Queensland", "Brisbane", "", "as")
         Match("South Australia", "Adelaide", "", "as")
@@ -138,7 +139,7 @@ Public Class Capital
         ' place or Arkansas queries would get Topeka.
         Match("Kansas", "Topeka", "", "us")
         Match("Kentucky", "Frankfort", "", "us")
-        Match("Loisiana", "Baton Rouge", "", "us")
+        Match("Louisiana", "Baton Rouge", "", "us")
         Match("Maine", "Augusta", "", "us")
         Match("Maryland", "Annapolis", "", "us")
         Match("Massachusetts", "Boston", "", "us")
@@ -448,6 +449,8 @@ Public Class Capital
         ' gets Edinburgh.
         Match("United Kingdom", "London", "the United Kingdom", "uk")
         Match("Great Britain", "London", "the United Kingdom", "uk")
+        ' "the US Virgin Islands" contains " the US", so the Virgin Islands come first.
+        Match("Virgin Islands", "Charlotte Amalie", "", "vg")
         ' The leading space keeps the short "USA" and "US" tokens from matching inside a longer
         ' word, so the input needs a space before the token. The U.S. states are listed earlier,
         ' so "Ohio in the USA" gets Columbus.
@@ -465,7 +468,6 @@ Public Class Capital
         Match("Vatican City", "Vatican City", "", "vt")
         Match("Venezuela", "Caracas", "", "ve")
         Match("Vietnam", "Hanoi", "", "vm")
-        Match("Virgin Islands", "Charlotte Amalie", "", "vg")
         Match("Wallis and Futuna", "Mata-Utu", "", "wf")
         ' The doubled quotes put literal quotation marks around none in the answer.
         Match("Western Sahara", """none""", "", "wi")

@@ -57,12 +57,13 @@ Public Class Follow
         If YesNo = "" Then Return S
 
         Dim BIR As String = Trim(BI.Response)
-        ' Only an answer to the close question is handled; both answers keep the chat going
-        ' and differ only in the call that follows.
+        ' Only an answer to the close question is handled: yes closes the program as Exit
+        ' (Ctrl+Q) does, and no keeps the chat going.
         If BIR Like "*Do you want me to close the MideTix program now?*" Then
             If YesNo = "yes" Then  ' Quit
-                S = "Great!  We can talk a little more."
+                S = "Okay.  Good-bye for now."
                 Shrug()
+                Mod1.aSysTray.keepActiveInNotificationArea()
             Else
                 S = "Great!  We can talk a little more."
                 Talk()

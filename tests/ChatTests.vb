@@ -66,9 +66,15 @@
         Assert.That(Say("what color is a tangerine"), Does.Not.Contain("cream"))
         Assert.That(Say("what color is tan"), Does.Contain("cream"))
         Assert.That(Say("what is the capital of France"), Does.Contain("Paris"))
+    End Sub
+
+    <Test> Public Sub CapitalsWhoseNameHoldsAnotherEntry()
         Assert.That(Say("what is the capital of Romania"), Does.Contain("Bucharest"))
         Assert.That(Say("what is the capital of Somalia"), Does.Contain("Mogadishu"))
         Assert.That(Say("what is the capital of Papua New Guinea"), Does.Contain("Port Moresby"))
+        Assert.That(Say("what is the capital of New South Wales"), Does.Contain("Sydney"))
+        Assert.That(Say("what is the capital of Louisiana"), Does.Contain("Baton Rouge"))
+        Assert.That(Say("what is the capital of the US Virgin Islands"), Does.Contain("Charlotte Amalie"))
     End Sub
 
     <Test> Public Sub RockPaperScissors()
@@ -94,8 +100,12 @@
         Assert.That(Say("heads or tails"), Does.Match("(?i)heads|tails"))
         Assert.That(Say("give me a lottery number"), Does.Contain("PowerBall"))
         Assert.That(Say("I am 30"), Does.Contain("30 years old?"))
-        Assert.That(Say("please stop talking"), Does.Contain("close the MideTix program"))
         Assert.That(Say("speak pig latin"), Does.Contain("Pig Latin"))
+        Assert.That(Say("please stop talking"), Does.Contain("close the MideTix program"))
+        Say("yes")
+        Assert.That(w.Visible, [Is].False, "yes closes the program to the tray, as Exit does")
+        Mod1.aSysTray.TrayMenuOpen_Click(Nothing, EventArgs.Empty)
+        Pump()
     End Sub
 
     <Test> Public Sub LikesProfanityAndSexualTopics()
